@@ -139,9 +139,10 @@ Module ModuleAnalysis
     '** display DataSets Table **
     Function displayTextDatasets(ByVal var As Int32) As Boolean
         ' Each pass writes into row 0 and then inserts a blank row above it, so the grid ends with
-        ' a blank top row and the items in reverse order. The first write needs a row 0 after
-        ' Clear.
+        ' a blank top row and the items in reverse order. After Clear row 0 is the row for new
+        ' records, which drops values, so Rows.Add gives the first write a real row 0.
         frmTEXminer.DataGridViewTDS.Rows.Clear()
+        frmTEXminer.DataGridViewTDS.Rows.Add()
 
         For pos As Int32 = 1 To pubTEXdataset.Count() - 1
             frmTEXminer.DataGridViewTDS(0, 0).Value = pos.ToString
@@ -349,6 +350,7 @@ Module ModuleAnalysis
         Dim pos As Int64
 
         frmTEXminer.DataGridViewSents.Rows.Clear()
+        frmTEXminer.DataGridViewSents.Rows.Add()
 
         ' Same top-insert layout as the dataset table: sentence pos ends up in row Count - pos.
         For pos = 1 To (pubTEXdbSents.Count() - 1)
@@ -359,6 +361,7 @@ Module ModuleAnalysis
         Next
 
         frmTEXminer.DataGridViewWords.Rows.Clear()
+        frmTEXminer.DataGridViewWords.Rows.Add()
         For pos = 1 To (pubTEXdbWords.Count() - 1)
             frmTEXminer.DataGridViewWords(0, 0).Value = pos.ToString
             frmTEXminer.DataGridViewWords(1, 0).Value = pubTEXdbWords(pos).wordsDSind
