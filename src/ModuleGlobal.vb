@@ -182,7 +182,7 @@ Module ModuleGlobal
         pubWhiteSpace(0) = " "
         pubWhiteSpace(1) = Chr(9)
         pubWhiteSpace(2) = Chr(13)
-        pubWhiteSpace(3) = Chr(13)
+        pubWhiteSpace(3) = Chr(10)
         pubWhiteSpace(4) = Chr(13)
         Return True
     End Function
