@@ -184,6 +184,44 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub NewAnsweredYesClearsTheListsGridsAndCounters()
+        Dim form As FormTEXminer = ShowForm()
+        BuildDatabase("Alpha is first.")
+        displayTextDatasets(0)
+        ' Under Mono the MsgBox is a form of its own; its default button is Yes.
+        Dim answer As New Timer() With {.Interval = 300}
+        AddHandler answer.Tick,
+            Sub(sender, e)
+                answer.Stop()
+                Application.OpenForms(Application.OpenForms.Count - 1).AcceptButton.PerformClick()
+            End Sub
+        answer.Start()
+        form.NewToolStripMenuItem.PerformClick()
+
+        Assert.Equal(New Integer() {1, 1, 1, 1},
+                     {pubTEXdataset.Count, pubAbbreviations.Count, pubTEXdbSents.Count, pubTEXdbWords.Count})
+        For Each grid As DataGridView In {form.DataGridViewTDS, form.DataGridViewSents, form.DataGridViewWords}
+            Assert.True(grid.Rows.Cast(Of DataGridViewRow)().All(Function(r) r.IsNewRow))
+        Next
+        Assert.Equal("00", form.TextBoxAbbreviations.Text & form.TextBoxDBallForms.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ViewBringsThePageToTheFrontAndExitClosesTheWindow()
+        Dim form As FormTEXminer = ShowForm()
+        Dim pages As Control.ControlCollection = form.TabControlViews.Controls
+        form.TextDatabaseToolStripMenuItem.PerformClick()
+        Assert.True(form.TabPageTextDB.Visible)
+        Assert.Equal(0, pages.GetChildIndex(form.TabPageTextDB))
+        form.TextDatasetsToolStripMenuItem.PerformClick()
+        Assert.True(form.TabPageTextDS.Visible)
+        Assert.Equal(0, pages.GetChildIndex(form.TabPageTextDS))
+
+        form.ExitToolStripMenuItem.PerformClick()
+        Assert.True(form.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub SentencesJoinAcrossAnAbbreviationAndANumber()
         ShowForm()
         readASCII(WriteFile("t.txt", "Ask Dr. Smith. It costs 3.5 units. Done"))
