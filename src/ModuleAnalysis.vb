@@ -149,8 +149,9 @@ Module ModuleAnalysis
             frmTEXminer.DataGridViewTDS(1, 0).Value = pubTEXdataset(pos).name
             frmTEXminer.DataGridViewTDS(2, 0).Value = pubTEXdataset(pos).length
 
-            ' Shows min(pubTEXbegin, length) - 1 characters, e.g. 99 for a text of 250 characters.
-            frmTEXminer.DataGridViewTDS(3, 0).Value = pubTEXdataset(pos).rawText.Substring(0, minOfTwo(pubTEXbegin, pubTEXdataset(pos).length) - 1)
+            ' Shows min(pubTEXbegin, length) - 1 characters, e.g. 99 for a text of 250 characters,
+            ' and none for an empty text.
+            frmTEXminer.DataGridViewTDS(3, 0).Value = pubTEXdataset(pos).rawText.Substring(0, maxOfTwo(minOfTwo(pubTEXbegin, pubTEXdataset(pos).length) - 1, 0))
             frmTEXminer.DataGridViewTDS.Rows.Insert(0, 1)
         Next
         frmTEXminer.TextBoxAbbreviations.Text = (pubAbbreviations.Count() - 1)

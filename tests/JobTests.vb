@@ -96,6 +96,10 @@ Public Class JobTests
         Assert.Equal(text.Substring(0, 99), form.DataGridViewTDS(3, 1).Value)
         Assert.Equal("1", form.DataGridViewTDS(0, 2).Value)
         Assert.Equal("First text", form.DataGridViewTDS(3, 2).Value)
+
+        readASCII(WriteFile("empty.txt", ""))
+        displayTextDatasets(0)
+        Assert.Equal("", form.DataGridViewTDS(3, 1).Value)
     End Sub
 
     <Fact>
