@@ -230,6 +230,13 @@ Module ModuleAnalysis
             End If
 
         Next
+        ' A text ending in a number or an abbreviation leaves its last sentence waiting; it is
+        ' stored without the "." that each wait appends.
+        If Not (tmpLPart = "") Then
+            mytdbs.sentences = tmpLPart.Substring(0, tmpLPart.Length() - 1)
+            mytdbs.sentsDSind = dsIndex
+            pubTEXdbSents.Add(mytdbs)
+        End If
 
         ' Counts all pieces, including empty and joined ones.
         Return tmpLSentences.Count()

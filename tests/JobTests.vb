@@ -229,10 +229,12 @@ Public Class JobTests
     Public Sub SentencesJoinAcrossAnAbbreviationAndANumber()
         ShowForm()
         readASCII(WriteFile("t.txt", "Ask Dr. Smith. It costs 3.5 units. Done"))
+        readASCII(WriteFile("end.txt", "Now pay 3."))
         readAbbreviations(WriteFile("abbr.txt", "Dr."))
         segmentToSentences(1)
+        segmentToSentences(2)
 
-        Assert.Equal(New String() {"Ask Dr. Smith", " It costs 3.5 units", " Done"}, Sentences())
+        Assert.Equal(New String() {"Ask Dr. Smith", " It costs 3.5 units", " Done", "Now pay 3"}, Sentences())
     End Sub
 
     <Fact>
