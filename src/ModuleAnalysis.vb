@@ -119,7 +119,7 @@ Module ModuleAnalysis
             TEXfile.WriteLine("<tr>")
             ' wordsDSind is the dataset in which the word was first found, not every dataset
             ' containing it.
-            TEXfile.WriteLine("<th>" & pos.ToString & "</th><th>" & pubTEXdbWords(pos).wordsDSind & "</th><th>" & pubTEXdbWords(pos).wordsCount & "</th><th>" & pubTEXdbWords(pos).words & "</th>")
+            TEXfile.WriteLine("<th>" & pos.ToString & "</th><th>" & pubTEXdbWords(pos).wordsDSind & "</th><th>" & pubTEXdbWords(pos).wordsCount & "</th><th>" & System.Net.WebUtility.HtmlEncode(pubTEXdbWords(pos).words) & "</th>")
             TEXfile.WriteLine("</tr>")
         Next
         TEXfile.WriteLine("</table>")
