@@ -85,9 +85,8 @@ Public Class FormTEXminer
         frmTEXminer.OpenFileDialog1.FileName = fSerial
         iDialog = frmTEXminer.OpenFileDialog1.ShowDialog
         fSerial = frmTEXminer.OpenFileDialog1.FileName
-        ' ShowDialog returns DialogResult, and 2 is Cancel. Any other result goes on to read the
-        ' chosen file.
-        If iDialog = 2 Then Exit Sub
+        ' Any result other than Cancel goes on to read the chosen file.
+        If iDialog = DialogResult.Cancel Then Exit Sub
 
         ' read serialized Project
         isCool = readSerialXML(fSerial)
@@ -113,7 +112,7 @@ Public Class FormTEXminer
         frmTEXminer.SaveFileDialog1.FileName = fSerial
         iDialog = frmTEXminer.SaveFileDialog1.ShowDialog
         fSerial = frmTEXminer.SaveFileDialog1.FileName
-        If iDialog = 2 Then Exit Sub
+        If iDialog = DialogResult.Cancel Then Exit Sub
 
         ' save Project as XML
         isCool = saveSerialXML(fSerial)
@@ -134,7 +133,7 @@ Public Class FormTEXminer
         frmTEXminer.OpenFileDialog1.FileName = fInput
         iDialog = frmTEXminer.OpenFileDialog1.ShowDialog
         fInput = frmTEXminer.OpenFileDialog1.FileName
-        If iDialog = 2 Then Exit Sub
+        If iDialog = DialogResult.Cancel Then Exit Sub
 
         isCool = readASCII(fInput)
         isCool = displayTextDatasets(0)
@@ -157,7 +156,7 @@ Public Class FormTEXminer
         frmTEXminer.OpenFileDialog1.FileName = fInput
         iDialog = frmTEXminer.OpenFileDialog1.ShowDialog
         fInput = frmTEXminer.OpenFileDialog1.FileName
-        If iDialog = 2 Then Exit Sub
+        If iDialog = DialogResult.Cancel Then Exit Sub
 
         isCool = readAbbreviations(fInput)
 
@@ -184,7 +183,7 @@ Public Class FormTEXminer
         frmTEXminer.SaveFileDialog1.FileName = fOutput
         iDialog = frmTEXminer.SaveFileDialog1.ShowDialog
         fOutput = frmTEXminer.SaveFileDialog1.FileName
-        If iDialog = 2 Then Exit Sub
+        If iDialog = DialogResult.Cancel Then Exit Sub
 
         ' save text database as HTML
         isCool = saveSortedWlist(fOutput)
