@@ -180,10 +180,10 @@ Module ModuleGlobal
 
     Function initWhiteSpace(ByVal var As Int32) As Boolean
         pubWhiteSpace(0) = " "
-        pubWhiteSpace(1) = Chr(9)
-        pubWhiteSpace(2) = Chr(13)
-        pubWhiteSpace(3) = Chr(10)
-        pubWhiteSpace(4) = Chr(13)
+        pubWhiteSpace(1) = vbTab
+        pubWhiteSpace(2) = vbCr
+        pubWhiteSpace(3) = vbLf
+        pubWhiteSpace(4) = vbCr
         Return True
     End Function
 
