@@ -107,7 +107,7 @@ Module ModuleGlobal
         ''' CompareTo uses String.Compare, so the two orders can differ. List.Sort without arguments
         ''' uses CompareTo.
         ''' </summary>
-        Public Shared Function sortYearAscending() As IComparer
+        Public Shared Function sortAscending() As IComparer
             Return New TEXdatabaseSortingHelper()
         End Function
 
@@ -146,7 +146,7 @@ Module ModuleGlobal
         ''' <summary>
         ''' Same difference between this comparer and CompareTo as in TEXdbSentences.
         ''' </summary>
-        Public Shared Function sortYearAscending() As IComparer
+        Public Shared Function sortAscending() As IComparer
             Return New TEXdatabaseSortingHelper()
         End Function
 
