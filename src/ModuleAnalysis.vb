@@ -163,9 +163,6 @@ Module ModuleAnalysis
     '**  sort data sets by collecting sentences  **
     Function buildTextDatabase(ByVal var As Int32) As Int64
 
-        Dim mytdbs As New TEXminer.ModuleGlobal.TEXdbSentences
-        Dim mytw As New TEXminer.ModuleGlobal.TEXdbWords
-
         Dim pos As Int32
         Dim DStext2sents As Int64
         Dim DStext2words As Int64
@@ -387,10 +384,7 @@ Module ModuleAnalysis
     '** get the data set index of a word by its word index
     Function getWordDSindex(ByVal wordIndex As Int64) As Int64
 
-        Dim foundSints As Int32
-
-        foundSints = pubTEXdbWords(wordIndex).wordsDSind
-        Return foundSints
+        Return pubTEXdbWords(wordIndex).wordsDSind
 
     End Function
 
