@@ -296,7 +296,7 @@ Public Class FormTEXminer
         Dim xmlneLen, xmlneBegin As XmlNodeList
         Dim xmlNodeASserial As XmlNodeList
 
-        Dim a As Long
+        Dim wordsTotal As Long
         Dim index As Long
         Dim pTEXdataset As New TEXdataset
         Dim pTEXdbSents As New TEXdbSentences
@@ -372,7 +372,7 @@ Public Class FormTEXminer
         Next
 
         ' XML subelements und child-elements referenzieren
-        a = 0
+        wordsTotal = 0
         xmlNodeASserial = xmlDoc.GetElementsByTagName("Words")
         xmlNR = xmlDoc.GetElementsByTagName("Wnumber")
         xmlName = xmlDoc.GetElementsByTagName("Wdataset")
@@ -389,10 +389,10 @@ Public Class FormTEXminer
 
             ' N is the total of all word counts, not the number of distinct words. Counts 3, 1 and
             ' 2 give N = 6.
-            a = a + pubTEXdbWords(index).wordsCount
+            wordsTotal = wordsTotal + pubTEXdbWords(index).wordsCount
 
         Next
-        pubTEXdbWordsGlobal.N = a
+        pubTEXdbWordsGlobal.N = wordsTotal
 
         xmlNR = Nothing
         xmlName = Nothing
