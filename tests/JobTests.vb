@@ -1,6 +1,6 @@
 ''' <summary>
-''' One test a job of ../shared/jobs.md, calling the modules in the order its menu handler does,
-''' then the rules the jobs rest on. The tests share the program's global lists, so they stay in
+''' One test a menu command, calling the modules in the order its handler does, then the rules
+''' the commands rest on. The tests share the program's global lists, so they stay in
 ''' this one class, which xunit runs one test at a time, and each starts from empty lists.
 ''' </summary>
 Public Class JobTests
